@@ -1,9 +1,13 @@
 Public Class Form2
     ''' <summary>
-    ''' Match cursor shared by both lists and kept between clicks; it advances before use and wraps
-    ''' to 0 past the last match.
+    ''' Match cursor shared by both lists and kept between clicks; it starts before the first match,
+    ''' advances before use, wraps to 0 past the last match and starts again when the text changes.
     ''' </summary>
-    Dim S As Integer = 0
+    Dim S As Integer = -1
+
+    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
+        S = -1
+    End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If Form1.ListBox1.Visible = True Then

@@ -91,7 +91,12 @@ Public Class Form1Tests
             搜尋.Button1.PerformClick()
             選取.Add(f.ListBox1.SelectedIndex)
         Next
-        Assert.Equal({1, 2, 0}, 選取)
+        Assert.Equal({0, 1, 2}, 選取)
+        搜尋.TextBox1.Text = "1"
+        搜尋.Button1.PerformClick()
+        搜尋.TextBox1.Text = ""
+        搜尋.Button1.PerformClick()
+        Assert.Equal(0, f.ListBox1.SelectedIndex)
         f.RadioButton2.Checked = True
         搜尋.TextBox1.Text = "1"
         搜尋.Button1.PerformClick()
