@@ -20,23 +20,20 @@ Public Class GRP
     ''' 511 characters are cut off.
     ''' </summary>
     Function 讀取設定(ByVal 項目 As String) As String
-        Dim lRet As UInteger
         Dim 區段 As String = "GameInfo" 'Ini中的區段
         Dim 值 As New StringBuilder(512)
-        Dim n As UInteger = Convert.ToUInt32(512) ' 允許字串最大的長度
-        lRet = GetPrivateProfileString(區段, 項目, "", 值, n, 設定檔路徑)
+        Dim n As UInteger = 512 ' 允許字串最大的長度
+        GetPrivateProfileString(區段, 項目, "", 值, n, 設定檔路徑)
         Return 值.ToString
     End Function
 #End Region
 
 #Region "寫入"
     Sub 寫入設定(ByVal 項目 As String, ByVal 寫入值 As String)
-        Dim lRet As UInteger
         Dim 區段 As String = "GameInfo" 'Ini中的區段
         Dim 值 As New StringBuilder(512)
-        Dim n As UInteger = Convert.ToUInt32(512) ' 允許字串最大的長度
         值.Append(寫入值)
-        lRet = WritePrivateProfileString(區段, 項目, 值, 設定檔路徑)
+        WritePrivateProfileString(區段, 項目, 值, 設定檔路徑)
     End Sub
 #End Region
 
